@@ -20,9 +20,9 @@ Public Class Form1
         ListBox1.SelectedItem = "auto bpf"
         f0 = My.Settings.f0
 
-        ' A stored zero means no frequency was saved yet, so 70.5 MHz is used.
-        If f0 = 0 Then f0 = 70.5
-        ' The slider counts hundredths of a MHz, so 70.5 MHz becomes 7050. A value outside
+        ' A stored zero means no frequency was saved yet, so 7.05 MHz is used.
+        If f0 = 0 Then f0 = 7.05
+        ' The slider counts hundredths of a MHz, so 7.05 MHz becomes 705. A value outside
         ' Minimum..Maximum makes the TrackBar throw.
         TrackBar1.Value = f0 * 100
         Frequency.Text = Format(f0, "##.#####0")
@@ -242,8 +242,8 @@ Public Class Form1
 
         Dim aa As Decimal
 
-        ' For example, 7050 becomes 70.5 and is shown as "70.5", since the format requires only
-        ' one decimal.
+        ' For example, 705 becomes 7.05 and is shown as "7.050000", since the format keeps six
+        ' decimals.
         aa = TrackBar1.Value / 100
 
         Frequency.Text = Format(aa, "##.#####0")
@@ -312,8 +312,6 @@ Public Class Form1
         If ComboBox1.Text = "100Hz" Then delta_f = 0
         If ComboBox1.Text = "10Hz" Then delta_f = 0
         If ComboBox1.Text = "1Hz" Then delta_f = 0
-
-        My.Settings.delta_f = Val(delta_f)
 
     End Sub
 
