@@ -9,14 +9,14 @@ Module DDS
     Public delta_f As Double
     Public Lower_freq As Double
     Public Upper_freq As Double
-    Public MCLK As Double = 75000000
-    Public div_x As Integer = 2
+    Public MCLK As Double
+    Public div_x As Integer
 
     ' Bit i of the AD9834 control word: B28, OPBITEN, SIGN/PIB and DIV2 set (&H2038).
     Public initialize0() As Integer = {0, 0, 0, 1, 1, 1, 0, 0, 0, 0, 0, 0, 0, 1, 0, 0}
 
     Public L_or_M As Boolean
-    Public bpf As String = "auto bpf"
+    Public bpf As String
     Public send_freq As String
     Public SendText As String
     Public SendData As String
