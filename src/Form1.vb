@@ -23,8 +23,8 @@ Public Class Form1
         ' A stored zero means no frequency was saved yet, so 7.05 MHz is used.
         If f0 = 0 Then f0 = 7.05
         ' The slider counts hundredths of a MHz, so 7.05 MHz becomes 705. A value outside
-        ' Minimum..Maximum makes the TrackBar throw.
-        TrackBar1.Value = f0 * 100
+        ' Minimum..Maximum makes the TrackBar throw, so it is held to the slider's ends.
+        TrackBar1.Value = Math.Min(Math.Max(f0 * 100, TrackBar1.Minimum), TrackBar1.Maximum)
         Frequency.Text = Format(f0, "##.#####0")
 
         ftstatus = FT_ListDevices(numDevs, "", FT_LIST_NUMBER_ONLY)
@@ -74,7 +74,7 @@ Public Class Form1
         SetFrequency(Trim(send_freq))
 
 
-        TrackBar1.Value = Val(Frequency.Text) * 100
+        TrackBar1.Value = Math.Min(Math.Max(Val(Frequency.Text) * 100, TrackBar1.Minimum), TrackBar1.Maximum)
 
         echo.Text = SendText
 

@@ -29,6 +29,8 @@ Public Class JobTests
         Assert.Equal(4, FilterCode())
         Assert.Equal(100, Lines().Single().Split(" "c).Length)
         Assert.Equal(710, form.TrackBar1.Value)
+        Tune("80")
+        Assert.Equal(7000, form.TrackBar1.Value)
     End Sub
 
     <Fact>
