@@ -5,13 +5,14 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Only these step values are restored. Any other saved value leaves the designer default
+        ' Each step of the list is restored. Any other saved value leaves the designer default
         ' "10kHz".
         If My.Settings.delta_f = 100 Then ComboBox1.Text = "100kHz"
         If My.Settings.delta_f = 50 Then ComboBox1.Text = "50kHz"
         If My.Settings.delta_f = 20 Then ComboBox1.Text = "20kHz"
         If My.Settings.delta_f = 10 Then ComboBox1.Text = "10kHz"
         If My.Settings.delta_f = 9 Then ComboBox1.Text = "9kHz"
+        If My.Settings.delta_f = 5 Then ComboBox1.Text = "5kHz"
         If My.Settings.delta_f = 1 Then ComboBox1.Text = "1kHz"
         If My.Settings.delta_f = 0.1 Then ComboBox1.Text = "100Hz"
         If My.Settings.delta_f = 0.01 Then ComboBox1.Text = "10Hz"
@@ -307,11 +308,10 @@ Public Class Form1
         If ComboBox1.Text = "9kHz" Then delta_f = 9
         If ComboBox1.Text = "5kHz" Then delta_f = 5
         If ComboBox1.Text = "1kHz" Then delta_f = 1
-        ' The three sub-kHz entries give a step of zero, so the wheel then changes nothing but
-        ' still resends.
-        If ComboBox1.Text = "100Hz" Then delta_f = 0
-        If ComboBox1.Text = "10Hz" Then delta_f = 0
-        If ComboBox1.Text = "1Hz" Then delta_f = 0
+        ' The three sub-kHz entries are fractions of a kHz.
+        If ComboBox1.Text = "100Hz" Then delta_f = 0.1
+        If ComboBox1.Text = "10Hz" Then delta_f = 0.01
+        If ComboBox1.Text = "1Hz" Then delta_f = 0.001
 
     End Sub
 

@@ -57,6 +57,8 @@ Public Class JobTests
     Sub Step_list_sets_the_step()
         form.ComboBox1.SelectedItem = "5kHz"
         Assert.Equal(5.0, delta_f)
+        form.ComboBox1.SelectedItem = "100Hz"
+        Assert.Equal(0.1, delta_f)
     End Sub
 
     <Fact>
@@ -103,16 +105,18 @@ Public Class JobTests
         Assert.True(form.TopMost)
     End Sub
 
-    <Fact>
-    Sub Close_saves_the_frequency_and_step_and_the_next_start_restores_them()
-        form.ComboBox1.SelectedItem = "50kHz"
-        form.Frequency.Text = "7.2"
+    <Theory>
+    <InlineData("7.2", "5kHz", "7.200000")>
+    <InlineData("80", "100Hz", "80.000000")>
+    Sub Close_saves_the_frequency_and_step_and_the_next_start_restores_them(ByVal frequency As String, ByVal stepSize As String, ByVal restored As String)
+        form.ComboBox1.SelectedItem = stepSize
+        form.Frequency.Text = frequency
         form.Button2.PerformClick()
         Assert.Equal("close", Lines().Last())
         Global.DDS_34.My.Settings.Reload()
         form = Start()
-        Assert.Equal("7.200000", form.Frequency.Text)
-        Assert.Equal("50kHz", form.ComboBox1.Text)
+        Assert.Equal(restored, form.Frequency.Text)
+        Assert.Equal(stepSize, form.ComboBox1.Text)
     End Sub
 
     <Fact>
