@@ -126,8 +126,10 @@ Public Class Form1
 
         End If
 
-        ' Clamping happens before the step is added, so the result can still land one step outside
-        ' the limits.
+        ' The step is in kHz, so dividing by 1000 gives MHz. For example, 7.0 with a 10 kHz step
+        ' becomes 7.01. The result is then clamped to the limits.
+        Frequency.Text = Val(Frequency.Text) + dd / 1000
+
         If Val(Frequency.Text) >= Upper_freq Then
 
             Frequency.Text = Upper_freq - 0.001
@@ -140,10 +142,6 @@ Public Class Form1
 
         End If
 
-
-        ' The step is in kHz, so dividing by 1000 gives MHz. For example, 7.0 with a 10 kHz step
-        ' becomes 7.01.
-        Frequency.Text = Val(Frequency.Text) + dd / 1000
         Frequency.Text = Format(Val(Frequency.Text), "##.#####0")
 
         lngBytesWritten = 0

@@ -6,9 +6,9 @@ Public Class RuleTests
     Inherits FormTest
 
     <Theory>
-    <InlineData("0.2", 120, ".510000")>
-    <InlineData("75", -120, "69.989000")>
-    Sub Wheel_clamps_to_the_band_before_stepping(ByVal frequency As String, ByVal delta As Integer, ByVal expected As String)
+    <InlineData("0.5", -120, ".500000")>
+    <InlineData("70", 120, "69.999000")>
+    Sub Wheel_keeps_the_stepped_frequency_inside_the_band(ByVal frequency As String, ByVal delta As Integer, ByVal expected As String)
         form.ComboBox1.SelectedItem = "10kHz"
         form.Frequency.Text = frequency
         Raise(form.Frequency, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, delta))
