@@ -184,9 +184,9 @@ Public Class Form1
     Private Sub Frequency_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Frequency.TextChanged
 
 
-        ' The pattern matches when any digit or dot appears anywhere in the text. Only text with
-        ' neither triggers the beep.
-        If Not Regex.IsMatch(Frequency.Text, "[0-9.]") Then
+        ' The pattern matches only when the text is made of digits and dots alone. Any other text
+        ' triggers the beep.
+        If Not Regex.IsMatch(Frequency.Text, "^[0-9.]+$") Then
             Beep()
 
             echo.Text = "error please input 0-9"
