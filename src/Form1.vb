@@ -109,8 +109,6 @@ Public Class Form1
 
         Dim dd As Decimal
 
-        Dim mvalue As String = ""
-
 
         WheelValue = e.Delta
 
@@ -239,13 +237,9 @@ Public Class Form1
 
     Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
 
-        Dim aa As Decimal
-
         ' For example, 705 becomes 7.05 and is shown as "7.050000", since the format keeps six
         ' decimals.
-        aa = TrackBar1.Value / 100
-
-        Frequency.Text = Format(aa, "##.#####0")
+        Frequency.Text = Format(TrackBar1.Value / 100, "##.#####0")
 
         ' Focus moves input to the slider and returns True on success. The frequency is sent only
         ' then.
@@ -343,7 +337,7 @@ Public Class Form1
 
         ftstatus = FT_SetBitMode(lngHandle, &HFF, &H1)
         ftstatus = FT_SetBaudRate(lngHandle, 30000)
-        SendData = ChangeChip(&HFS, 1)
+        SendData = ChangeChip(&HF, 1)
 
 
         If ftstatus <> FT_OK Then  ' Report error
