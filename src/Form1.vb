@@ -68,7 +68,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles write.Click
+    Private Sub write_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles write.Click
 
         ' SetDatas must run first because it fills send_freq, which SetFrequency then sends.
         SetDatas(Val(Frequency.Text))
@@ -107,26 +107,26 @@ Public Class Form1
 
     Private Sub Frequency_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Frequency.MouseWheel
 
-        Dim dd As Decimal
+        Dim wheel_step As Decimal
 
 
         WheelValue = e.Delta
 
-        ' A delta from -1 to 1 leaves dd at zero, so the event only re-clamps, reformats and
-        ' resends.
+        ' A delta from -1 to 1 leaves wheel_step at zero, so the event only re-clamps, reformats
+        ' and resends.
         If WheelValue > 1 Then
 
-            dd = delta_f
+            wheel_step = delta_f
 
         ElseIf WheelValue < -1 Then
 
-            dd = delta_f * -1
+            wheel_step = delta_f * -1
 
         End If
 
         ' The step is in kHz, so dividing by 1000 gives MHz. For example, 7.0 with a 10 kHz step
         ' becomes 7.01. The result is then clamped to the limits.
-        Frequency.Text = Val(Frequency.Text) + dd / 1000
+        Frequency.Text = Val(Frequency.Text) + wheel_step / 1000
 
         If Val(Frequency.Text) >= Upper_freq Then
 
