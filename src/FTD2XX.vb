@@ -16,9 +16,9 @@ Module FTD2XX
     Public lngBytesWritten As Integer
     Public LoggerList As String
 
-    Public Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByRef arg1 As Integer, ByVal arg2 As String, ByVal dwFlags As Integer) As Integer
+    Public Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByRef lngNumDevs As Integer, ByVal lpszBuffer As String, ByVal dwFlags As Integer) As Integer
     Public Declare Function FT_Open Lib "FTD2XX.DLL" (ByVal intDeviceNumber As Integer, ByRef lngHandle As IntPtr) As Integer
-    Private Declare Function FT_OpenEx Lib "FTD2XX.DLL" (ByVal arg1 As String, ByVal arg2 As Integer, ByRef lngHandle As IntPtr) As Integer
+    Private Declare Function FT_OpenEx Lib "FTD2XX.DLL" (ByVal lpszSerial As String, ByVal dwFlags As Integer, ByRef lngHandle As IntPtr) As Integer
     Public Declare Function FT_SetBitMode Lib "FTD2XX.DLL" (ByVal lngHandle As IntPtr, ByVal intMask As Byte, ByVal intEnable As Byte) As Integer
     Public Declare Function FT_SetBaudRate Lib "FTD2XX.DLL" (ByVal lngHandle As IntPtr, ByVal lngBaudRate As Integer) As Integer
     Public Declare Function FT_Write Lib "FTD2XX.DLL" (ByVal lngHandle As IntPtr, ByVal lpszBuffer As String, ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer
