@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Xunit
 
-' One test a job of DESIGN.md, each through Form1 as the program runs it. The words expected are
+' One test a job of the program, each through Form1 as the program runs it. The words expected are
 ' the control word and the two FREQ0 words of 7.1 MHz (x4, MCLK 75 MHz) unless said otherwise.
 Public Class JobTests
     Inherits FormTest
